@@ -1,0 +1,63 @@
+' The tests drive the program's own forms, the default instances that chunkMan and clsChunk
+' use, so they run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+Module Helpers
+
+    ReadOnly Property Main As splitter.frmMain
+        Get
+            Dim form = splitter.My.MyProject.Forms.frmMain
+            If Not form.Visible Then form.Show()
+            Return form
+        End Get
+    End Property
+
+    Function TempDir() As String
+        Dim dir = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        Directory.CreateDirectory(dir)
+        Return dir
+    End Function
+
+    Function MakeFile(ByVal name As String, ByVal length As Integer) As Byte()
+        Dim data(length - 1) As Byte
+        For i = 0 To length - 1
+            data(i) = CByte((i * 7 + i \ 256) Mod 256)
+        Next
+        File.WriteAllBytes(name, data)
+        Return data
+    End Function
+
+    Function Slice(ByVal data As Byte(), ByVal offset As Integer, ByVal length As Integer) As Byte()
+        Dim part(length - 1) As Byte
+        Array.Copy(data, offset, part, 0, length)
+        Return part
+    End Function
+
+    ''' <summary>Fills in a 2500-byte source and the destination prefix DEST, then clicks Analyize.</summary>
+    Function Analyize(ByVal dir As String, Optional ByVal chunkSize As String = "1 KB") As Byte()
+        Dim data = MakeFile(Path.Combine(dir, "source.bin"), 2500)
+        With Main
+            .txtSource.Text = Path.Combine(dir, "source.bin")
+            .txtDest.Text = Path.Combine(dir, "DEST")
+            .cmbChunkSize.Text = chunkSize
+            .cmbBufferSize.Text = "1 KB"
+            .btnAnalyize.PerformClick()
+        End With
+        Return data
+    End Function
+
+    Function Cell(ByVal row As Integer, ByVal column As Integer) As String
+        Return Main.grid.Items(row).SubItems(column).Text
+    End Function
+
+    ' Each row of the grid as its cells' text and its check.
+    Function Rows() As String()
+        Return Main.grid.Items.Cast(Of ListViewItem)().Select(Function(item) String.Join("|", item.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(cell) cell.Text)) & "|" & item.Checked).ToArray()
+    End Function
+
+    ' Load has no path to it but its file dialog, so the tests call the method behind it.
+    Sub LoadSetup(ByVal name As String)
+        GetType(splitter.frmMain).GetMethod("loadFile", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main, New Object() {name})
+    End Sub
+
+End Module

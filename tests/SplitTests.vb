@@ -1,0 +1,100 @@
+Public Class SplitTests
+
+    <Fact>
+    Sub AnalyizeListsTheChunks()
+        Dim dir = TempDir()
+        Analyize(dir)
+        Assert.Equal(3, Main.grid.Items.Count)
+        For i = 0 To 2
+            Assert.Equal(i.ToString(), Cell(i, 1))
+            Assert.Equal(Path.Combine(dir, "DEST.00" & i), Cell(i, 2))
+        Next
+        Assert.Equal({"0", "1,024", "2,048"}, {Cell(0, 3), Cell(1, 3), Cell(2, 3)})
+        Assert.Equal({"1,024", "1,024", "452"}, {Cell(0, 5), Cell(1, 5), Cell(2, 5)})
+    End Sub
+
+    <Fact>
+    Sub ExportSelectedWritesOnlyTheCheckedChunks()
+        Dim dir = TempDir()
+        Dim data = Analyize(dir)
+        Main.grid.Items(1).Checked = False
+        Main.btnSplit.PerformClick()
+        Assert.Equal(Slice(data, 0, 1024), File.ReadAllBytes(Path.Combine(dir, "DEST.000")))
+        Assert.False(File.Exists(Path.Combine(dir, "DEST.001")))
+        Assert.Equal(Slice(data, 2048, 452), File.ReadAllBytes(Path.Combine(dir, "DEST.002")))
+        Assert.Equal("Done", Main.status.Text)
+        Assert.Equal("Export Selected", Main.btnSplit.Text)
+    End Sub
+
+    <Fact>
+    Sub ChunksAreChosenInTheGridAndByAllOrNone()
+        Analyize(TempDir())
+        Main.grid.Items(1).Checked = False
+        splitter.chunkMan.drawGrid()
+        Assert.False(Main.grid.Items(1).Checked)
+        Assert.True(Main.grid.Items(0).Checked)
+        Main.btnSelect.PerformClick()
+        Assert.All(Main.grid.Items.Cast(Of ListViewItem)(), Sub(item) Assert.False(item.Checked))
+        Main.btnSelect.PerformClick()
+        Assert.All(Main.grid.Items.Cast(Of ListViewItem)(), Sub(item) Assert.True(item.Checked))
+    End Sub
+
+    <Fact>
+    Sub ReApplyDestinationRenamesTheSelectedChunks()
+        Dim dir = TempDir()
+        Analyize(dir)
+        Main.grid.Items(1).Checked = False
+        Main.txtDest.Text = Path.Combine(dir, "NEW")
+        Main.ReApplyDestinationToSelectedItemsToolStripMenuItem.PerformClick()
+        Assert.Equal(Path.Combine(dir, "NEW.000"), Cell(0, 2))
+        Assert.Equal(Path.Combine(dir, "DEST.001"), Cell(1, 2))
+        Assert.Equal(Path.Combine(dir, "NEW.002"), Cell(2, 2))
+    End Sub
+
+    <Fact>
+    Sub NewEmptiesTheFieldsAndTheGrid()
+        Analyize(TempDir())
+        Main.NewToolStripMenuItem.PerformClick()
+        Assert.Equal("", Main.txtSource.Text)
+        Assert.Equal("", Main.txtDest.Text)
+        Assert.Equal(0, Main.grid.Items.Count)
+    End Sub
+
+    <Fact>
+    Sub SaveThenLoadRestoresTheSetup()
+        Dim dir = TempDir()
+        Analyize(dir)
+        Main.grid.Items(1).Checked = False
+        Main.btnSplit.PerformClick()
+        Main.saveFile = Path.Combine(dir, "setup.ssf")
+        Main.SaveToolStripMenuItem.PerformClick()
+        Dim before = Rows()
+        Main.NewToolStripMenuItem.PerformClick()
+        LoadSetup(Path.Combine(dir, "setup.ssf"))
+        Assert.Equal(Path.Combine(dir, "source.bin"), Main.txtSource.Text)
+        Assert.Equal(Path.Combine(dir, "DEST"), Main.txtDest.Text)
+        Assert.Equal("1 KB", Main.cmbChunkSize.Text)
+        Assert.Equal("1 KB", Main.cmbBufferSize.Text)
+        Assert.Equal(before, Rows())
+        Assert.Equal({"Done", "Pending", "Done"}, {Cell(0, 6), Cell(1, 6), Cell(2, 6)})
+    End Sub
+
+    <Fact>
+    Sub ShutdownWhenDoneSplittingCallsTheShutdownCommand()
+        Dim log = Path.Combine(TempDir(), "shutdown.log")
+        Environment.SetEnvironmentVariable("SHUTDOWN_LOG", log)
+        Analyize(TempDir())
+        Main.ShutdownWhenDoneSplittingToolStripMenuItem.Checked = True
+        Try
+            Main.btnSplit.PerformClick()
+        Finally
+            Main.ShutdownWhenDoneSplittingToolStripMenuItem.Checked = False
+        End Try
+        For i = 1 To 100
+            If File.Exists(log) Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Assert.Contains("ShutDown /s", File.ReadAllText(log))
+    End Sub
+
+End Class
