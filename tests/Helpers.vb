@@ -1,6 +1,15 @@
 ' The tests drive the program's own forms, the default instances that chunkMan and clsChunk
-' use, so they run one at a time.
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+' use, so they run one at a time, and the forms are disposed when all have run: under Mono a
+' form left to the finalizer can fail as the tests end.
+<CollectionDefinition("forms")>
+Public Class FormsCollection
+    Implements ICollectionFixture(Of FormsCollection), IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        splitter.My.MyProject.Forms.frmJoiner = Nothing
+        splitter.My.MyProject.Forms.frmMain = Nothing
+    End Sub
+End Class
 
 Module Helpers
 

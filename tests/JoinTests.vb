@@ -1,3 +1,4 @@
+<Collection("forms")>
 Public Class JoinTests
 
     ReadOnly Property Joiner As splitter.frmJoiner

@@ -1,3 +1,4 @@
+<Collection("forms")>
 Public Class SplitTests
 
     <Fact>
