@@ -104,6 +104,10 @@ Public Class frmMain
 
     End Sub
 
+    Private Sub SaveAsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAsToolStripMenuItem.Click
+        saveAs()
+    End Sub
+
     Private Sub saveAs()
         Me.diagFileSave.OverwritePrompt = True
         Me.diagFileSave.Filter = "Splitter Setup Files (*.ssf)|*.ssf|All Files (*.*)|*.*"
