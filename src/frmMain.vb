@@ -73,7 +73,7 @@ Public Class frmMain
         init()
     End Sub
 
-    Private Sub ReApplyDestinationToSelectedItemsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReApplyDestinationToSelectedItemsToolStripMenuItem.Click
+    Private Sub ReApplyDestinationToSelectedItemsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReApplyDestinationToSelectedItemsToolStripMenuItem.Click, btnReApply.Click
         chunkMan.resetDests()
     End Sub
 

@@ -41,7 +41,7 @@ Public Class SplitTests
     End Sub
 
     <Fact>
-    Sub ReApplyDestinationRenamesTheSelectedChunks()
+    Sub ReApplyFromTheMenuOrTheButtonRenamesTheSelectedChunks()
         Dim dir = TempDir()
         Analyize(dir)
         Main.grid.Items(1).Checked = False
@@ -50,6 +50,9 @@ Public Class SplitTests
         Assert.Equal(Path.Combine(dir, "NEW.000"), Cell(0, 2))
         Assert.Equal(Path.Combine(dir, "DEST.001"), Cell(1, 2))
         Assert.Equal(Path.Combine(dir, "NEW.002"), Cell(2, 2))
+        Main.txtDest.Text = Path.Combine(dir, "BUTTON")
+        Main.btnReApply.PerformClick()
+        Assert.Equal({Path.Combine(dir, "BUTTON.000"), Path.Combine(dir, "DEST.001")}, {Cell(0, 2), Cell(1, 2)})
     End Sub
 
     <Fact>
