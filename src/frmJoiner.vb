@@ -47,6 +47,10 @@ Public Class frmJoiner
         joinFiles()
     End Sub
 
+    Private Sub btnReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReset.Click
+        lstJoin.Items.Clear()
+    End Sub
+
     Private Sub joinFiles()
         If appendToDest Then writeByte = FileLen(txtDest.Text) Else writeByte = 0
         Dim fo As System.IO.FileStream = System.IO.File.OpenWrite(txtDest.Text)

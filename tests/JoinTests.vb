@@ -34,4 +34,11 @@ Public Class JoinTests
         Assert.Equal("Done Joining Files", Main.status.Text)
     End Sub
 
+    <Fact>
+    Sub ResetEmptiesTheJoinList()
+        Joiner.lstJoin.Items.Add("a file")
+        Joiner.btnReset.PerformClick()
+        Assert.Equal(0, Joiner.lstJoin.Items.Count)
+    End Sub
+
 End Class
