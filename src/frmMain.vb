@@ -165,6 +165,7 @@ Public Class frmMain
         Loop
 
         FileClose(FileNum)
+        chunkMan.sourceFile = txtSource.Text
         chunkMan.drawGrid()       
     End Sub
 

@@ -84,6 +84,19 @@ Public Class SplitTests
     End Sub
 
     <Fact>
+    Sub ExportAfterLoadReadsTheLoadedSource()
+        Dim dir = TempDir()
+        Dim data = Analyize(dir)
+        Main.saveFile = Path.Combine(dir, "setup.ssf")
+        Main.SaveToolStripMenuItem.PerformClick()
+        Main.NewToolStripMenuItem.PerformClick()
+        LoadSetup(Path.Combine(dir, "setup.ssf"))
+        Main.btnSplit.PerformClick()
+        Assert.Equal(Slice(data, 1024, 1024), File.ReadAllBytes(Path.Combine(dir, "DEST.001")))
+        Assert.Equal(Slice(data, 2048, 452), File.ReadAllBytes(Path.Combine(dir, "DEST.002")))
+    End Sub
+
+    <Fact>
     Sub ShutdownWhenDoneSplittingCallsTheShutdownCommand()
         Dim log = Path.Combine(TempDir(), "shutdown.log")
         Environment.SetEnvironmentVariable("SHUTDOWN_LOG", log)
