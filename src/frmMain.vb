@@ -54,7 +54,7 @@ Public Class frmMain
 
     Public Sub setProgress(ByVal decMin As Decimal, ByVal decMax As Decimal, ByVal decCurrent As Decimal)
         Dim decValue As Decimal
-        decValue = 100 * decMin / decMax
+        decValue = 100 * (decCurrent - decMin) / (decMax - decMin)
         decValue = Int(decValue)
         If decValue < 0 Then decValue = 0
         If decValue > 100 Then decValue = 100

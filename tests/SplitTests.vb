@@ -97,6 +97,12 @@ Public Class SplitTests
     End Sub
 
     <Fact>
+    Sub TheProgressBarShowsTheShareOfTheRangeDone()
+        Main.setProgress(1000, 3000, 2000)
+        Assert.Equal(50, Main.progress.Value)
+    End Sub
+
+    <Fact>
     Sub ShutdownWhenDoneSplittingCallsTheShutdownCommand()
         Dim log = Path.Combine(TempDir(), "shutdown.log")
         Environment.SetEnvironmentVariable("SHUTDOWN_LOG", log)
