@@ -94,6 +94,8 @@ Public Class clsChunk
 
         Dim fileRead As System.IO.FileStream = System.IO.File.OpenRead(chunkMan.sourceFile)
         Dim fileWrite As System.IO.FileStream = System.IO.File.OpenWrite(filename)
+        ' OpenWrite does not truncate, so a longer file already there would keep its old tail.
+        fileWrite.SetLength(0)
 
         myStatus = 1
         chunkMan.drawGrid()

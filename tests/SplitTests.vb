@@ -84,6 +84,16 @@ Public Class SplitTests
     End Sub
 
     <Fact>
+    Sub ExportOverALongerChunkFileLeavesItExactlyTheChunk()
+        Dim dir = TempDir()
+        Dim data = Analyize(dir, "2 KB")
+        Main.btnSplit.PerformClick()
+        Analyize(dir)
+        Main.btnSplit.PerformClick()
+        Assert.Equal(Slice(data, 0, 1024), File.ReadAllBytes(Path.Combine(dir, "DEST.000")))
+    End Sub
+
+    <Fact>
     Sub ExportAfterLoadReadsTheLoadedSource()
         Dim dir = TempDir()
         Dim data = Analyize(dir)
