@@ -47,9 +47,7 @@ Public Class SplitTests
         Main.grid.Items(1).Checked = False
         Main.txtDest.Text = Path.Combine(dir, "NEW")
         Main.ReApplyDestinationToSelectedItemsToolStripMenuItem.PerformClick()
-        Assert.Equal(Path.Combine(dir, "NEW.000"), Cell(0, 2))
-        Assert.Equal(Path.Combine(dir, "DEST.001"), Cell(1, 2))
-        Assert.Equal(Path.Combine(dir, "NEW.002"), Cell(2, 2))
+        Assert.Equal({Path.Combine(dir, "NEW.000"), Path.Combine(dir, "DEST.001"), Path.Combine(dir, "NEW.002")}, {Cell(0, 2), Cell(1, 2), Cell(2, 2)})
         Main.txtDest.Text = Path.Combine(dir, "BUTTON")
         Main.btnReApply.PerformClick()
         Assert.Equal({Path.Combine(dir, "BUTTON.000"), Path.Combine(dir, "DEST.001")}, {Cell(0, 2), Cell(1, 2)})
