@@ -69,4 +69,12 @@ Module Helpers
         GetType(splitter.frmMain).GetMethod("loadFile", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main, New Object() {name})
     End Sub
 
+    ' File > Save to setup.ssf, File > New, then loading it back.
+    Sub SaveNewAndLoad(ByVal dir As String)
+        Main.saveFile = Path.Combine(dir, "setup.ssf")
+        Main.SaveToolStripMenuItem.PerformClick()
+        Main.NewToolStripMenuItem.PerformClick()
+        LoadSetup(Path.Combine(dir, "setup.ssf"))
+    End Sub
+
 End Module

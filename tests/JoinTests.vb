@@ -1,12 +1,11 @@
 <Collection("forms")>
 Public Class JoinTests
 
-    ReadOnly Property Joiner As splitter.frmJoiner
-        Get
-            Main.JoinFilesToolStripMenuItem1.PerformClick()
-            Return splitter.My.MyProject.Forms.frmJoiner
-        End Get
-    End Property
+    ' Stuff > Join Files.
+    Function OpenJoiner() As splitter.frmJoiner
+        Main.JoinFilesToolStripMenuItem1.PerformClick()
+        Return splitter.My.MyProject.Forms.frmJoiner
+    End Function
 
     <Fact>
     Sub JoinFilesJoinsInOrderOverALongerFileOrAfterItsEnd()
@@ -14,21 +13,22 @@ Public Class JoinTests
         Main.cmbBufferSize.Text = "1 KB"
         Dim first = MakeFile(Path.Combine(dir, "a"), 1500)
         Dim second = MakeFile(Path.Combine(dir, "b"), 700)
-        Dim old = MakeFile(Path.Combine(dir, "joined"), 5000)
-        Joiner.lstJoin.Items.Clear()
-        Joiner.lstJoin.Items.AddRange({Path.Combine(dir, "a"), Path.Combine(dir, "b")})
-        Joiner.txtDest.Text = Path.Combine(dir, "joined")
-        Joiner.btnJoin.PerformClick()
+        MakeFile(Path.Combine(dir, "joined"), 5000)
+        Dim joiner = OpenJoiner()
+        joiner.lstJoin.Items.Clear()
+        joiner.lstJoin.Items.AddRange({Path.Combine(dir, "a"), Path.Combine(dir, "b")})
+        joiner.txtDest.Text = Path.Combine(dir, "joined")
+        joiner.btnJoin.PerformClick()
         Dim joined = first.Concat(second).ToArray()
         Assert.Equal(joined, File.ReadAllBytes(Path.Combine(dir, "joined")))
 
         ' The append choice is made in the destination's file dialog, so it is set here directly.
         Dim appendToDest = GetType(splitter.frmJoiner).GetField("appendToDest", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        appendToDest.SetValue(Joiner, True)
+        appendToDest.SetValue(joiner, True)
         Try
-            Joiner.btnJoin.PerformClick()
+            joiner.btnJoin.PerformClick()
         Finally
-            appendToDest.SetValue(Joiner, False)
+            appendToDest.SetValue(joiner, False)
         End Try
         Assert.Equal(joined.Concat(joined).ToArray(), File.ReadAllBytes(Path.Combine(dir, "joined")))
         Assert.Equal("Done Joining Files", Main.status.Text)
@@ -36,9 +36,10 @@ Public Class JoinTests
 
     <Fact>
     Sub ResetEmptiesTheJoinList()
-        Joiner.lstJoin.Items.Add("a file")
-        Joiner.btnReset.PerformClick()
-        Assert.Equal(0, Joiner.lstJoin.Items.Count)
+        Dim joiner = OpenJoiner()
+        joiner.lstJoin.Items.Add("a file")
+        joiner.btnReset.PerformClick()
+        Assert.Equal(0, joiner.lstJoin.Items.Count)
     End Sub
 
 End Class
