@@ -77,4 +77,27 @@ Module Helpers
         LoadSetup(Path.Combine(dir, "setup.ssf"))
     End Sub
 
+    ' Runs the action and answers the file dialog it opens, the one modal window, as a user would:
+    ' types the file name, if one is given, and presses the button.
+    Sub AnswerFileDialog(ByVal action As Action, ByVal button As String, Optional ByVal fileName As String = Nothing)
+        Dim answer As New Timer With {.Interval = 200}
+        AddHandler answer.Tick, Sub()
+                                    For Each dialog As Form In Application.OpenForms
+                                        If Not dialog.Modal Then Continue For
+                                        answer.Stop()
+                                        Dim controls = Descendants(dialog)
+                                        If fileName IsNot Nothing Then controls.OfType(Of ComboBox)().First(Function(box) box.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
+                                        controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = button).PerformClick()
+                                        Exit For
+                                    Next
+                                End Sub
+        answer.Start()
+        action()
+        answer.Stop()
+    End Sub
+
+    Function Descendants(ByVal parent As Control) As Control()
+        Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(Descendants(c))).ToArray()
+    End Function
+
 End Module

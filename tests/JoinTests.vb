@@ -22,16 +22,20 @@ Public Class JoinTests
         Dim joined = first.Concat(second).ToArray()
         Assert.Equal(joined, File.ReadAllBytes(Path.Combine(dir, "joined")))
 
-        ' The append choice is made in the destination's file dialog, so it is set here directly.
-        Dim appendToDest = GetType(splitter.frmJoiner).GetField("appendToDest", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        appendToDest.SetValue(joiner, True)
+        SetAppend(joiner, True)
         Try
             joiner.btnJoin.PerformClick()
         Finally
-            appendToDest.SetValue(joiner, False)
+            SetAppend(joiner, False)
         End Try
         Assert.Equal(joined.Concat(joined).ToArray(), File.ReadAllBytes(Path.Combine(dir, "joined")))
         Assert.Equal("Done Joining Files", Main.status.Text)
+    End Sub
+
+    ' The append choice is made in a message box after the destination's file dialog, so it is
+    ' set here directly.
+    Sub SetAppend(ByVal joiner As splitter.frmJoiner, ByVal value As Boolean)
+        GetType(splitter.frmJoiner).GetField("appendToDest", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(joiner, value)
     End Sub
 
     <Fact>

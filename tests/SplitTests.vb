@@ -128,27 +128,9 @@ Public Class SplitTests
         Analyize(dir)
         Main.saveFile = Path.Combine(dir, "old.ssf")
         Main.SaveToolStripMenuItem.PerformClick()
-        ' Answers the file dialog, the one modal window, as a user would.
-        Dim answer As New Timer With {.Interval = 200}
-        AddHandler answer.Tick, Sub()
-                                    For Each dialog As Form In Application.OpenForms
-                                        If Not dialog.Modal Then Continue For
-                                        answer.Stop()
-                                        Dim controls = Descendants(dialog)
-                                        controls.OfType(Of ComboBox)().First(Function(box) box.Text = "old.ssf").Text = Path.Combine(dir, "new.ssf")
-                                        controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Save").PerformClick()
-                                        Exit For
-                                    Next
-                                End Sub
-        answer.Start()
-        Main.SaveAsToolStripMenuItem.PerformClick()
-        answer.Stop()
+        AnswerFileDialog(Sub() Main.SaveAsToolStripMenuItem.PerformClick(), "Save", Path.Combine(dir, "new.ssf"))
         Assert.Equal(Path.Combine(dir, "new.ssf"), Main.saveFile)
         Assert.Equal(File.ReadAllLines(Path.Combine(dir, "old.ssf")), File.ReadAllLines(Path.Combine(dir, "new.ssf")))
     End Sub
-
-    Function Descendants(ByVal parent As Control) As Control()
-        Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(Descendants(c))).ToArray()
-    End Function
 
 End Class
