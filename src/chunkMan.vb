@@ -64,6 +64,12 @@ Module chunkMan
         Dim chunkSize As Double
         Dim strChunkSize As String = frmMain.cmbChunkSize.Text
         chunkSize = CDbl(convertToBytes(strChunkSize))
+        ' A size of 0 would give an endless number of chunks.
+        If chunkSize = 0 Then
+            frmMain.status.Text = "The chunk size must be more than 0 bytes."
+            drawGrid()
+            Exit Sub
+        End If
 
         Dim numChunks As Double = (totalSize / chunkSize)
         ' Rounds a fractional count up, so 2500 / 1024 = 2.44 becomes 3 chunks.

@@ -15,6 +15,21 @@ Public Class SplitTests
     End Sub
 
     <Fact>
+    Sub AChunkSizeOf0IsRefused()
+        ' Were it taken, the chunk list would grow without end; emptying it makes that loop fail.
+        Dim watchdog As New Timer With {.Interval = 2000}
+        AddHandler watchdog.Tick, Sub() splitter.chunkMan.reset()
+        watchdog.Start()
+        Try
+            Analyize(TempDir(), "0")
+        Finally
+            watchdog.Stop()
+        End Try
+        Assert.Equal(0, Main.grid.Items.Count)
+        Assert.Equal("The chunk size must be more than 0 bytes.", Main.status.Text)
+    End Sub
+
+    <Fact>
     Sub ExportSelectedWritesOnlyTheCheckedChunks()
         Dim dir = TempDir()
         Dim data = Analyize(dir)
