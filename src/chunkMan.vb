@@ -195,12 +195,14 @@ Module chunkMan
             For i = 0 To myChunkList.Count - 1
                 If myChunkList.Item(i).checked Then myChunkList.Item(i).export()
                 drawGrid()
-                ' The abort flag is set by the Else branch below and checked only after each
-                ' chunk, so the current chunk always finishes.
+                ' The abort flag is set by the Else branch below; clsChunk.export stops the current
+                ' chunk at its next buffer, and no further chunk is started.
                 If abortExport = True Then
                     Exit For
                 End If
             Next i
+            ' The Else branch has already shown the abort; an aborted export is not done.
+            If abortExport Then Exit Sub
             frmMain.status.Text = "Done"
             frmMain.btnSplit.Text = "Export Selected"
             frmMain.progress.Value = 0

@@ -43,6 +43,27 @@ Public Class SplitTests
     End Sub
 
     <Fact>
+    Sub AbortStopsTheExportReleasesTheChunkFileAndDoesNotShutDown()
+        Dim dir = TempDir()
+        Analyize(dir)
+        ' Presses Abort as chunk 1 starts.
+        Dim abort As EventHandler = Sub()
+                                        If Main.status.Text.StartsWith("Writing chunk 1") Then Main.btnSplit.PerformClick()
+                                    End Sub
+        AddHandler Main.status.TextChanged, abort
+        Main.ShutdownWhenDoneSplittingToolStripMenuItem.Checked = True
+        Try
+            Main.btnSplit.PerformClick()
+        Finally
+            RemoveHandler Main.status.TextChanged, abort
+            Main.ShutdownWhenDoneSplittingToolStripMenuItem.Checked = False
+        End Try
+        Assert.Equal("Aborted", Main.status.Text)
+        Assert.Equal("Export Selected", Main.btnSplit.Text)
+        Assert.False(File.Exists(Path.Combine(dir, "DEST.002")))
+    End Sub
+
+    <Fact>
     Sub ChunksAreChosenInTheGridAndByAllOrNone()
         Analyize(TempDir())
         Main.grid.Items(1).Checked = False
