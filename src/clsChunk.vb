@@ -101,39 +101,42 @@ Public Class clsChunk
         chunkMan.drawGrid()
         Debug.Print("chunk " & myNum & " starting export at byte " & nextByteInChunk)
 
-        While nextByteInChunk <= lastByteInChunk
-            ' Checked once per buffer, so an abort takes effect between reads.
-            If chunkMan.abortExport Then Exit Sub
+        ' Both files are closed however the copy ends: done, aborted or failed.
+        Try
+            While nextByteInChunk <= lastByteInChunk
+                ' Checked once per buffer, so an abort takes effect between reads.
+                If chunkMan.abortExport Then Exit Sub
 
-            fileRead.Position() = Convert.ToInt64(nextByteInChunk)
-            fileWrite.Position() = Convert.ToInt64(writePointer)
+                fileRead.Position() = Convert.ToInt64(nextByteInChunk)
+                fileWrite.Position() = Convert.ToInt64(writePointer)
 
-            If (nextByteInChunk + byteBufferSize <= lastByteInChunk) Then
-                size = byteBufferSize
-            Else
-                size = lastByteInChunk - nextByteInChunk
-            End If
+                If (nextByteInChunk + byteBufferSize <= lastByteInChunk) Then
+                    size = byteBufferSize
+                Else
+                    size = lastByteInChunk - nextByteInChunk
+                End If
 
-            If size = 0 Then Exit While
+                If size = 0 Then Exit While
 
-            For i As Integer = 0 To byteBufferSize
-                bytesFromFile(i) = 0
-            Next
+                For i As Integer = 0 To byteBufferSize
+                    bytesFromFile(i) = 0
+                Next
 
-            fileRead.Read(bytesFromFile, 0, size)
-            fileWrite.Write(bytesFromFile, 0, size)
+                fileRead.Read(bytesFromFile, 0, size)
+                fileWrite.Write(bytesFromFile, 0, size)
 
-            frmMain.setProgress(myOffset, lastByteInChunk, nextByteInChunk)
-            System.Windows.Forms.Application.DoEvents()
+                frmMain.setProgress(myOffset, lastByteInChunk, nextByteInChunk)
+                System.Windows.Forms.Application.DoEvents()
 
-            nextByteInChunk = nextByteInChunk + size
-            writePointer = writePointer + size
-        End While
+                nextByteInChunk = nextByteInChunk + size
+                writePointer = writePointer + size
+            End While
 
-        myStatus = 2
-
-        fileRead.Close()
-        fileWrite.Close()
+            myStatus = 2
+        Finally
+            fileRead.Close()
+            fileWrite.Close()
+        End Try
     End Sub
 
     ''' <summary>

@@ -61,6 +61,7 @@ Public Class SplitTests
         Assert.Equal("Aborted", Main.status.Text)
         Assert.Equal("Export Selected", Main.btnSplit.Text)
         Assert.False(File.Exists(Path.Combine(dir, "DEST.002")))
+        File.Open(Path.Combine(dir, "DEST.001"), FileMode.Open, FileAccess.ReadWrite, FileShare.None).Close()
     End Sub
 
     <Fact>
