@@ -112,7 +112,7 @@ Public Class frmMain
         Me.diagFileSave.OverwritePrompt = True
         Me.diagFileSave.Filter = "Splitter Setup Files (*.ssf)|*.ssf|All Files (*.*)|*.*"
         Me.diagFileSave.FileName = saveFile
-        Me.diagFileSave.ShowDialog()
+        If Me.diagFileSave.ShowDialog() <> DialogResult.OK Then Exit Sub
         saveFile = diagFileSave.FileName
         If saveFile = "" Then Exit Sub
         save()
@@ -121,7 +121,7 @@ Public Class frmMain
     Private Sub LoadToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoadToolStripMenuItem.Click
         Me.diagFileOpen.Filter = "Splitter Setup Files (*.ssf)|*.ssf|All Files (*.*)|*.*"
         Me.diagFileOpen.FileName = saveFile
-        Me.diagFileOpen.ShowDialog()
+        If Me.diagFileOpen.ShowDialog() <> DialogResult.OK Then Exit Sub
 
         If diagFileOpen.FileName = "" Then Exit Sub
         loadFile(diagFileOpen.FileName)

@@ -170,4 +170,18 @@ Public Class SplitTests
         Assert.Equal(File.ReadAllLines(Path.Combine(dir, "old.ssf")), File.ReadAllLines(Path.Combine(dir, "new.ssf")))
     End Sub
 
+    <Fact>
+    Sub CancellingLoadOrSaveAsKeepsTheSetupAndItsFile()
+        Dim dir = TempDir()
+        Analyize(dir)
+        Main.saveFile = Path.Combine(dir, "setup.ssf")
+        Main.SaveToolStripMenuItem.PerformClick()
+        Dim saved = File.ReadAllText(Main.saveFile)
+        Main.txtDest.Text = Path.Combine(dir, "OTHER")
+        AnswerFileDialog(Sub() Main.LoadToolStripMenuItem.PerformClick(), "Cancel")
+        Assert.Equal(Path.Combine(dir, "OTHER"), Main.txtDest.Text)
+        AnswerFileDialog(Sub() Main.SaveAsToolStripMenuItem.PerformClick(), "Cancel")
+        Assert.Equal(saved, File.ReadAllText(Path.Combine(dir, "setup.ssf")))
+    End Sub
+
 End Class
