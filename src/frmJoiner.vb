@@ -26,6 +26,9 @@ Public Class frmJoiner
                     ' Cancel leaves the destination text and the append choice unchanged.
                     Exit Sub
                 End If
+            Else
+                ' A file that does not exist yet has nothing to append to.
+                appendToDest = False
             End If
             txtDest.Text = .FileName
         End With

@@ -39,6 +39,24 @@ Public Class JoinTests
     End Sub
 
     <Fact>
+    Sub ANewDestinationPickedAfterChoosingAppendIsWrittenFromItsStart()
+        Dim dir = TempDir()
+        Main.cmbBufferSize.Text = "1 KB"
+        Dim data = MakeFile(Path.Combine(dir, "a"), 1500)
+        Dim joiner = OpenJoiner()
+        joiner.lstJoin.Items.Clear()
+        joiner.lstJoin.Items.Add(Path.Combine(dir, "a"))
+        SetAppend(joiner, True)
+        Try
+            AnswerFileDialog(Sub() joiner.btnBrowseDest.PerformClick(), "Save", Path.Combine(dir, "new"))
+            joiner.btnJoin.PerformClick()
+        Finally
+            SetAppend(joiner, False)
+        End Try
+        Assert.Equal(data, File.ReadAllBytes(Path.Combine(dir, "new")))
+    End Sub
+
+    <Fact>
     Sub ResetEmptiesTheJoinList()
         Dim joiner = OpenJoiner()
         joiner.lstJoin.Items.Add("a file")
