@@ -12,7 +12,7 @@ Public Class frmJoiner
             .OverwritePrompt = False
             .Filter = "All Files (*.*)|*.*"
             .FileName = ""
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
             If System.IO.File.Exists(.FileName) Then
                 Dim yn = MsgBox("Would you like to append to this file?" & vbCrLf & _
                                 "   Yes = Append" & vbCrLf & _

@@ -5,14 +5,14 @@ Public Class frmMain
         Debug.Print("---")
         diagFileOpen.Filter = "All Files (*.*)|*.*"
         diagFileOpen.FileName = ""
-        diagFileOpen.ShowDialog()
+        If diagFileOpen.ShowDialog() <> DialogResult.OK Then Exit Sub
         txtSource.Text = diagFileOpen.FileName
     End Sub
 
     Private Sub btnBrowseDest_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnBrowseDest.Click
         diagFileSave.Filter = "All Files (*.*)|*.*"
         diagFileSave.FileName = ""
-        diagFileSave.ShowDialog()
+        If diagFileSave.ShowDialog() <> DialogResult.OK Then Exit Sub
         txtDest.Text = diagFileSave.FileName
     End Sub
 
