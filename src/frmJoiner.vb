@@ -61,12 +61,20 @@ Public Class frmJoiner
         ' its old tail after the joined data.
         If Not appendToDest Then fo.SetLength(0)
 
-        For i = 0 To lstJoin.Items.Count - 1
-            Dim fileName As String = lstJoin.Items.Item(i)
-            mergeFile(fileName, fo)
-        Next
-
-        fo.Close()
+        ' Join and Reset are off while this join holds the destination and reads the list, and the
+        ' destination is closed however the join ends.
+        btnJoin.Enabled = False
+        btnReset.Enabled = False
+        Try
+            For i = 0 To lstJoin.Items.Count - 1
+                Dim fileName As String = lstJoin.Items.Item(i)
+                mergeFile(fileName, fo)
+            Next
+        Finally
+            fo.Close()
+            btnJoin.Enabled = True
+            btnReset.Enabled = True
+        End Try
         frmMain.status.Text = "Done Joining Files"
         If frmMain.ShutdownWhenDoneJoiningToolStripMenuItem.Checked Then frmMain.shutdown()
     End Sub

@@ -57,6 +57,33 @@ Public Class JoinTests
     End Sub
 
     <Fact>
+    Sub JoinAndResetWaitForARunningJoin()
+        Dim dir = TempDir()
+        Main.cmbBufferSize.Text = "1 KB"
+        Dim first = MakeFile(Path.Combine(dir, "a"), 1500)
+        Dim second = MakeFile(Path.Combine(dir, "b"), 700)
+        Dim joiner = OpenJoiner()
+        joiner.lstJoin.Items.Clear()
+        joiner.lstJoin.Items.AddRange({Path.Combine(dir, "a"), Path.Combine(dir, "b")})
+        joiner.txtDest.Text = Path.Combine(dir, "joined")
+        ' Clicks Join and Reset while the first file is merged.
+        Dim clickAgain As EventHandler = Sub()
+                                             If Main.status.Text = "Merging " & Path.Combine(dir, "a") Then
+                                                 joiner.btnJoin.PerformClick()
+                                                 joiner.btnReset.PerformClick()
+                                             End If
+                                         End Sub
+        AddHandler Main.status.TextChanged, clickAgain
+        Try
+            joiner.btnJoin.PerformClick()
+        Finally
+            RemoveHandler Main.status.TextChanged, clickAgain
+        End Try
+        Assert.Equal(first.Concat(second).ToArray(), File.ReadAllBytes(Path.Combine(dir, "joined")))
+        Assert.Equal(2, joiner.lstJoin.Items.Count)
+    End Sub
+
+    <Fact>
     Sub ResetEmptiesTheJoinList()
         Dim joiner = OpenJoiner()
         joiner.lstJoin.Items.Add("a file")
