@@ -186,6 +186,11 @@ Module chunkMan
     Public Sub export()
         'export selected
         If LCase(frmMain.btnSplit.Text) = "export selected" Then
+            ' A buffer of 0 bytes would copy nothing and still mark each chunk done.
+            If convertToBytes(frmMain.cmbBufferSize.Text) = 0 Then
+                frmMain.status.Text = "The buffer size must be more than 0 bytes."
+                Exit Sub
+            End If
             ' The button caption doubles as the export or abort state, so its text must stay
             ' exactly "Export Selected".
             frmMain.btnSplit.Text = "Abort"

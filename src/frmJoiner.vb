@@ -55,6 +55,11 @@ Public Class frmJoiner
     End Sub
 
     Private Sub joinFiles()
+        ' A buffer of 0 bytes would copy nothing and still report the join done.
+        If convertToBytes(frmMain.cmbBufferSize.Text) = 0 Then
+            frmMain.status.Text = "The buffer size must be more than 0 bytes."
+            Exit Sub
+        End If
         If appendToDest Then writeByte = FileLen(txtDest.Text) Else writeByte = 0
         Dim fo As System.IO.FileStream = System.IO.File.OpenWrite(txtDest.Text)
         ' OpenWrite does not truncate, so without this an overwrite onto a longer file would leave
