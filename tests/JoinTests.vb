@@ -7,19 +7,25 @@ Public Class JoinTests
         Return splitter.My.MyProject.Forms.frmJoiner
     End Function
 
-    <Fact>
-    Sub JoinFilesJoinsInOrderOverALongerFileOrAfterItsEnd()
-        Dim dir = TempDir()
+    ' Makes the files a (1500 bytes) and b (700 bytes), lists them in the joiner with the
+    ' destination "joined" and a 1 KB buffer, and gives back what their join must hold.
+    Function JoinerForAAndB(ByVal dir As String, ByRef joined As Byte()) As splitter.frmJoiner
         Main.cmbBufferSize.Text = "1 KB"
-        Dim first = MakeFile(Path.Combine(dir, "a"), 1500)
-        Dim second = MakeFile(Path.Combine(dir, "b"), 700)
-        MakeFile(Path.Combine(dir, "joined"), 5000)
+        joined = MakeFile(Path.Combine(dir, "a"), 1500).Concat(MakeFile(Path.Combine(dir, "b"), 700)).ToArray()
         Dim joiner = OpenJoiner()
         joiner.lstJoin.Items.Clear()
         joiner.lstJoin.Items.AddRange({Path.Combine(dir, "a"), Path.Combine(dir, "b")})
         joiner.txtDest.Text = Path.Combine(dir, "joined")
+        Return joiner
+    End Function
+
+    <Fact>
+    Sub JoinFilesJoinsInOrderOverALongerFileOrAfterItsEnd()
+        Dim dir = TempDir()
+        MakeFile(Path.Combine(dir, "joined"), 5000)
+        Dim joined As Byte() = Nothing
+        Dim joiner = JoinerForAAndB(dir, joined)
         joiner.btnJoin.PerformClick()
-        Dim joined = first.Concat(second).ToArray()
         Assert.Equal(joined, File.ReadAllBytes(Path.Combine(dir, "joined")))
 
         SetAppend(joiner, True)
@@ -59,13 +65,8 @@ Public Class JoinTests
     <Fact>
     Sub JoinAndResetWaitForARunningJoin()
         Dim dir = TempDir()
-        Main.cmbBufferSize.Text = "1 KB"
-        Dim first = MakeFile(Path.Combine(dir, "a"), 1500)
-        Dim second = MakeFile(Path.Combine(dir, "b"), 700)
-        Dim joiner = OpenJoiner()
-        joiner.lstJoin.Items.Clear()
-        joiner.lstJoin.Items.AddRange({Path.Combine(dir, "a"), Path.Combine(dir, "b")})
-        joiner.txtDest.Text = Path.Combine(dir, "joined")
+        Dim joined As Byte() = Nothing
+        Dim joiner = JoinerForAAndB(dir, joined)
         ' Clicks Join and Reset while the first file is merged.
         Dim clickAgain As EventHandler = Sub()
                                              If Main.status.Text = "Merging " & Path.Combine(dir, "a") Then
@@ -79,7 +80,7 @@ Public Class JoinTests
         Finally
             RemoveHandler Main.status.TextChanged, clickAgain
         End Try
-        Assert.Equal(first.Concat(second).ToArray(), File.ReadAllBytes(Path.Combine(dir, "joined")))
+        Assert.Equal(joined, File.ReadAllBytes(Path.Combine(dir, "joined")))
         Assert.Equal(2, joiner.lstJoin.Items.Count)
     End Sub
 
