@@ -13,7 +13,7 @@ Module chunkMan
 
     'creates the gridview columns.
     Public Sub setupGrid()
-        Static first As Boolean
+        Static columnsAdded As Boolean
         Dim colWidth() As Integer
         ReDim colWidth(6)
 
@@ -21,7 +21,7 @@ Module chunkMan
         With frmMain.grid
             ' After the first call, the current column widths are kept so the user's resizing
             ' survives a redraw. They must be read before Clear removes the columns.
-            If first = True Then
+            If columnsAdded = True Then
                 For i As Integer = 0 To 6
                     colWidth(i) = .Columns.Item(i).Width
                 Next i
@@ -45,7 +45,7 @@ Module chunkMan
             .Columns.Add("Size", colWidth(5), HorizontalAlignment.Left)
             .Columns.Add("Status", colWidth(6), HorizontalAlignment.Left)
         End With
-        first = True
+        columnsAdded = True
     End Sub
 
     Public Sub setChecked(ByVal chunkNum As Double, ByVal boolChecked As Boolean)
@@ -77,25 +77,25 @@ Module chunkMan
             numChunks += 1 'for to nearest
             numChunks = Int(numChunks)
         End If
-        Dim a As Decimal = 0
-        Dim prev As Decimal = 0
+        Dim offset As Decimal = 0
+        Dim size As Decimal = 0
         Dim i As Double
         With frmMain
             For i = 0 To numChunks - 1
                 ' Keeps the form responsive while a large list is built.
                 Application.DoEvents()
                 If i = 0 Then
-                    a = 0
+                    offset = 0
                 Else
                     ' Chunks are contiguous: each starts where the previous one ends, so offsets
                     ' never overlap or leave gaps.
-                    a = myChunkList.Item(i - 1).offset + myChunkList.Item(i - 1).size
+                    offset = myChunkList.Item(i - 1).offset + myChunkList.Item(i - 1).size
                 End If
-                prev = chunkSize
+                size = chunkSize
                 ' Only the last chunk can be short. For example, 2500 bytes in 1024-byte chunks
                 ' gives sizes 1024, 1024 and 452.
-                If (a + prev) > totalSize Then prev = (totalSize - a)
-                Dim chunk As New clsChunk(i, a, prev, .txtDest.Text)
+                If (offset + size) > totalSize Then size = (totalSize - offset)
+                Dim chunk As New clsChunk(i, offset, size, .txtDest.Text)
 
                 myChunkList.Add(chunk)
             Next i
@@ -123,31 +123,31 @@ Module chunkMan
         If InStr(1, strChunkSize, "mb") > 0 Then unit = 2
         If InStr(1, strChunkSize, "gb") > 0 Then unit = 3
         If InStr(1, strChunkSize, "tb") > 0 Then unit = 4
-        Dim t As String = 0
-        Dim d As Double = 0
-        Dim a As String = ""
+        Dim digits As String = "0"
+        Dim amount As Double = 0
+        Dim character As String = ""
         Dim i As Integer = 0
 
         For i = 1 To Len(strChunkSize)
-            a = Mid(strChunkSize, i, 1)
+            character = Mid(strChunkSize, i, 1)
             ' Only digits and dots are kept, so signs and spaces are dropped. With the leading
             ' "0", "1.5 MB" becomes "01.5", which is 1.5 and gives 1572864 bytes.
-            If Val(a) > 0 Or a = "0" Or a = "." Then
-                t = t & a
+            If Val(character) > 0 Or character = "0" Or character = "." Then
+                digits = digits & character
             End If
         Next i
         ' Text with no digits yields 0.
-        d = Val(t)
-        convertToBytes = CDec(d)
+        amount = Val(digits)
+        convertToBytes = CDec(amount)
         Select Case unit
             Case 1 'kb
-                convertToBytes = CDec(d * 1024)
+                convertToBytes = CDec(amount * 1024)
             Case 2 'mb
-                convertToBytes = CDec(d * 1048576)
+                convertToBytes = CDec(amount * 1048576)
             Case 3 'gb
-                convertToBytes = CDec(d * 1073741824)
+                convertToBytes = CDec(amount * 1073741824)
             Case 4 'TB
-                convertToBytes = CDec(d * 1099511627776)
+                convertToBytes = CDec(amount * 1099511627776)
         End Select
     End Function
 
@@ -238,21 +238,21 @@ Module chunkMan
 
     Public Sub loadChunks(ByRef f As Integer)
         reset() 'clean up old data
-        Dim s As String = ""
+        Dim line As String = ""
         ' After reset this starts at -1, so the first loaded chunk gets index 0.
-        Dim a As Double = myChunkList.Count - 1
+        Dim chunkNum As Double = myChunkList.Count - 1
         Do While Not EOF(f)
-            Input(f, s)
-            If s.ToLower = "<start chunk>" Then
-                a += 1
-                Dim chunk As New clsChunk(a, 0, 0, "")
+            Input(f, line)
+            If line.ToLower = "<start chunk>" Then
+                chunkNum += 1
+                Dim chunk As New clsChunk(chunkNum, 0, 0, "")
                 myChunkList.Add(chunk)
                 ' The chunk reads its own fields from the same stream.
-                myChunkList(a).loadself(f)
+                myChunkList(chunkNum).loadSelf(f)
             End If
 
 
-            If s.ToLower = "</chunks>" Then
+            If line.ToLower = "</chunks>" Then
                 Exit Do
             End If
         Loop
