@@ -61,9 +61,7 @@ Module chunkMan
         Dim totalSize As Double = FileLen(sourceFile)
         frmMain.status.Text = Format(totalSize, "###,###,###,###,###,###") & " Total Bytes."
 
-        Dim chunkSize As Double
-        Dim strChunkSize As String = frmMain.cmbChunkSize.Text
-        chunkSize = CDbl(convertToBytes(strChunkSize))
+        Dim chunkSize As Double = convertToBytes(frmMain.cmbChunkSize.Text)
         ' A size of 0 would give an endless number of chunks.
         If chunkSize = 0 Then
             frmMain.status.Text = "The chunk size must be more than 0 bytes."
