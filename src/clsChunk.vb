@@ -56,17 +56,17 @@ Public Class clsChunk
 
         ' Last byte inclusive: offset 100 with size 50 shows 100 to 149.
         Dim endPos As Decimal = offset + size - 1
-        Dim s As New ListViewItem
+        Dim item As New ListViewItem
 
         ' A new item already has its own empty first column, so the number goes in the second.
-        s.SubItems.Add(Trim(Str(myNum)))
-        s.SubItems.Add(filename)
-        s.SubItems.Add(Format(offset, "###,###,###,###,###,##0"))
-        s.SubItems.Add(Format(endPos, "###,###,###,###,###,##0"))
-        s.SubItems.Add(Format(size, "###,###,###,###,###,##0"))
-        s.SubItems.Add(stats)
-        s.Checked = mySelected
-        frmMain.grid.Items.Add(s)
+        item.SubItems.Add(Trim(Str(myNum)))
+        item.SubItems.Add(filename)
+        item.SubItems.Add(Format(offset, "###,###,###,###,###,##0"))
+        item.SubItems.Add(Format(endPos, "###,###,###,###,###,##0"))
+        item.SubItems.Add(Format(size, "###,###,###,###,###,##0"))
+        item.SubItems.Add(stats)
+        item.Checked = mySelected
+        frmMain.grid.Items.Add(item)
 
     End Sub
 
@@ -83,12 +83,12 @@ Public Class clsChunk
         frmMain.setProgress(myOffset, myOffset + mySize, myOffset)
 
         ' One past the chunk's last byte; the loop copies up to, not including, this position.
-        Dim lastByteInChunk As Decimal = myOffset + mySize
+        Dim chunkEnd As Decimal = myOffset + mySize
         Dim byteBufferSize As Decimal = convertToBytes(frmMain.cmbBufferSize.Text)
 
         Dim bytesFromFile() As Byte = New Byte((Convert.ToInt32(byteBufferSize))) {}
         Dim nextByteInChunk As Decimal = myOffset
-        Dim size As Integer
+        Dim bytesToRead As Integer
         ' Each chunk file is written from its own start, whatever the offset in the source.
         Dim writePointer As Decimal = 0
 
@@ -103,33 +103,33 @@ Public Class clsChunk
 
         ' Both files are closed however the copy ends: done, aborted or failed.
         Try
-            While nextByteInChunk <= lastByteInChunk
+            While nextByteInChunk <= chunkEnd
                 ' Checked once per buffer, so an abort takes effect between reads.
                 If chunkMan.abortExport Then Exit Sub
 
                 fileRead.Position() = Convert.ToInt64(nextByteInChunk)
                 fileWrite.Position() = Convert.ToInt64(writePointer)
 
-                If (nextByteInChunk + byteBufferSize <= lastByteInChunk) Then
-                    size = byteBufferSize
+                If (nextByteInChunk + byteBufferSize <= chunkEnd) Then
+                    bytesToRead = byteBufferSize
                 Else
-                    size = lastByteInChunk - nextByteInChunk
+                    bytesToRead = chunkEnd - nextByteInChunk
                 End If
 
-                If size = 0 Then Exit While
+                If bytesToRead = 0 Then Exit While
 
                 For i As Integer = 0 To byteBufferSize
                     bytesFromFile(i) = 0
                 Next
 
-                fileRead.Read(bytesFromFile, 0, size)
-                fileWrite.Write(bytesFromFile, 0, size)
+                fileRead.Read(bytesFromFile, 0, bytesToRead)
+                fileWrite.Write(bytesFromFile, 0, bytesToRead)
 
-                frmMain.setProgress(myOffset, lastByteInChunk, nextByteInChunk)
+                frmMain.setProgress(myOffset, chunkEnd, nextByteInChunk)
                 System.Windows.Forms.Application.DoEvents()
 
-                nextByteInChunk = nextByteInChunk + size
-                writePointer = writePointer + size
+                nextByteInChunk = nextByteInChunk + bytesToRead
+                writePointer = writePointer + bytesToRead
             End While
 
             myStatus = 2
