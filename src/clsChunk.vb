@@ -86,7 +86,7 @@ Public Class clsChunk
         Dim chunkEnd As Decimal = myOffset + mySize
         Dim byteBufferSize As Decimal = convertToBytes(frmMain.cmbBufferSize.Text)
 
-        Dim bytesFromFile() As Byte = New Byte((Convert.ToInt32(byteBufferSize))) {}
+        Dim bytesFromFile() As Byte = New Byte(Convert.ToInt32(byteBufferSize)) {}
         Dim nextByteInChunk As Decimal = myOffset
         Dim bytesToRead As Integer
         ' Each chunk file is written from its own start, whatever the offset in the source.
@@ -107,8 +107,8 @@ Public Class clsChunk
                 ' Checked once per buffer, so an abort takes effect between reads.
                 If chunkMan.abortExport Then Exit Sub
 
-                fileRead.Position() = Convert.ToInt64(nextByteInChunk)
-                fileWrite.Position() = Convert.ToInt64(writePointer)
+                fileRead.Position = Convert.ToInt64(nextByteInChunk)
+                fileWrite.Position = Convert.ToInt64(writePointer)
 
                 If (nextByteInChunk + byteBufferSize <= chunkEnd) Then
                     bytesToRead = byteBufferSize

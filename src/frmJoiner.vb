@@ -91,7 +91,7 @@ Public Class frmJoiner
         Dim fr As System.IO.FileStream = System.IO.File.OpenRead(fileName)
         ' The bound is the last index, so the buffer holds byteBufferSize + 1 bytes and the
         ' clearing loop below covers all of it.
-        Dim bytesFromFile() As Byte = New Byte((Convert.ToInt32(byteBufferSize))) {}
+        Dim bytesFromFile() As Byte = New Byte(Convert.ToInt32(byteBufferSize)) {}
 
         Dim nextByte As Decimal = 0
         Dim lenF As Decimal = fr.Length
@@ -99,8 +99,8 @@ Public Class frmJoiner
 
         frmMain.status.Text = "Merging " & fileName
         While nextByte <= lenF
-            fr.Position() = Convert.ToInt64(nextByte)
-            fo.Position() = Convert.ToInt64(writeByte)
+            fr.Position = Convert.ToInt64(nextByte)
+            fo.Position = Convert.ToInt64(writeByte)
 
             If (nextByte + byteBufferSize <= lenF) Then
                 bytesToRead = byteBufferSize
